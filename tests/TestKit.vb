@@ -1,0 +1,121 @@
+Imports System.Reflection
+Imports Microsoft.Win32
+Imports Mono.Data.Sqlite
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' What the tests share: a new registry key and database, the program's own main window (the
+''' default instance Form1, as the start makes it), and a user's answers to the windows that come
+''' up on top of it.
+''' </summary>
+Public Module TestKit
+    Public Const Key As String = "Software\Belbevan\ActKanriTyo"
+
+    ''' <summary>A new database file made from the schema, as the README makes one.</summary>
+    Public Function NewDatabase() As String
+        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".mdb")
+        SqliteConnection.CreateFile(path)
+        Sql(path, IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ActInfo.sql")))
+        Return path
+    End Function
+
+    ''' <summary>Runs SQL on the file beside the program's connection; returns the first value.</summary>
+    Public Function Sql(path As String, text As String) As Object
+        Using cn As New SqliteConnection("Data Source=" & path)
+            cn.Open()
+            Using Com As New SqliteCommand(text, cn)
+                Return Com.ExecuteScalar()
+            End Using
+        End Using
+    End Function
+
+    ''' <summary>A new registry key, licensed through LINOFrm as a user does it, pointing at db.</summary>
+    Public Sub NewRegistry(Optional db As String = "")
+        Registry.CurrentUser.DeleteSubKeyTree(Key, False)
+        Using f As New LINOFrm
+            f.Show()
+            f.TextBox1.Text = "KtD9M2Pw0X"
+            f.Button1.PerformClick()
+        End Using
+        Setting("ActInfoPath") = db
+    End Sub
+
+    Public Property Setting(name As String) As String
+        Get
+            Using k As RegistryKey = Registry.CurrentUser.OpenSubKey(Key)
+                Return If(k Is Nothing, Nothing, CStr(k.GetValue(name)))
+            End Using
+        End Get
+        Set(value As String)
+            Using k As RegistryKey = Registry.CurrentUser.CreateSubKey(Key)
+                k.SetValue(name, value)
+            End Using
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' Shows the main window as the start does; answers go to the windows that come up (see
+    ''' Answering). Returns the texts of the messages shown.
+    ''' </summary>
+    Public Function Start(ByRef main As Form1, ParamArray answers As Object()) As List(Of String)
+        Dim f As Form1 = Global.TalveTix.My.MyProject.Forms.Form1
+        main = f
+        Return Answering(Sub() f.Show(), answers)
+    End Function
+
+    ''' <summary>Closes every window, the main one last, as the user would.</summary>
+    Public Sub CloseAll()
+        For Each f As Form In Application.OpenForms.Cast(Of Form).Reverse().ToList()
+            f.Close()
+        Next
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>
+    ''' Runs act while a user answers each window that comes up modally, in order: a DialogResult
+    ''' answers a message box, an Action(Of Form) acts on any other window. Past the answers given, a
+    ''' message box gets its default button and another window is closed, so no test hangs.
+    ''' Returns the texts of the message boxes shown.
+    ''' </summary>
+    Public Function Answering(act As Action, ParamArray answers As Object()) As List(Of String)
+        Dim shown As New List(Of String)
+        Dim pending As New Queue(Of Object)(answers)
+        Dim seen As New HashSet(Of Form)
+        Dim watching As Action(Of Action) = Nothing
+        ' A timer does not tick again while its Tick runs, so each answer runs under a new one that
+        ' watches for the windows that the answer itself brings up.
+        watching =
+            Sub(inner)
+                Dim t As New Timer With {.Interval = 50}
+                AddHandler t.Tick,
+                    Sub()
+                        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                            If Not f.Modal OrElse Not f.Visible OrElse Not seen.Add(f) Then Continue For
+                            Dim answer As Object = If(pending.Count > 0, pending.Dequeue(), Nothing)
+                            If f.GetType().Name = "MessageBoxForm" Then
+                                shown.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f)))
+                                f.DialogResult = If(TypeOf answer Is DialogResult, CType(answer, DialogResult), DialogResult.OK)
+                            ElseIf TypeOf answer Is Action(Of Form) Then
+                                watching(Sub() CType(answer, Action(Of Form))(f))
+                            Else
+                                f.Close()
+                            End If
+                        Next
+                    End Sub
+                t.Start()
+                Try
+                    inner()
+                Finally
+                    t.Dispose()
+                End Try
+            End Sub
+        watching(act)
+        Return shown
+    End Function
+
+    ''' <summary>Raises a control's event as Windows Forms does, through its On... method.</summary>
+    Public Sub Raise(control As Object, name As String, e As EventArgs)
+        control.GetType().GetMethod("On" & name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public, Nothing, {e.GetType()}, Nothing).Invoke(control, {e})
+    End Sub
+End Module
