@@ -42,6 +42,7 @@ Public Class Form1
     Public FukiDasiMemo As String
     Public FukiDasiMemoName As String
     Dim DGV3KoshinMuyo As Integer = 0
+    Dim DGV5KoshinMuyo As Integer = 0
     Public MailAdByUser As String = ""
     Public FileOutTiTle As String
     Public FileOutCnt As String
@@ -215,7 +216,9 @@ Public Class Form1
             ' IDs are local time as yyyyMMddHHmmss and have a fixed width, so ORDER BY FrmtID
             ' sorts by creation time. Two rows created within the same second get the same ID.
             FrmtID = DateTime.Now.ToString("yyyyMMddHHmmss")
+            DGV5KoshinMuyo = 1
             DataGridView5.Rows.Add(FrmtID, "1", "", "", "", "", "", "")
+            DGV5KoshinMuyo = 0
 
             FmtSelfUpSign = 1
             TextBox11.Text = ""
@@ -251,7 +254,9 @@ Public Class Form1
             ElseIf (RowCnt.ToString).Length - FrmtNo.Length = 5 Then
                 FrmtNo = "      " & FrmtNo
             End If
+            DGV5KoshinMuyo = 1
             DataGridView5.Rows.Add(Dr.GetString(0), FrmtNo, Dr.GetString(1), Dr.GetString(2), Dr.GetString(3), Dr.GetString(4), Dr.GetString(5), Dr.GetString(6))
+            DGV5KoshinMuyo = 0
             i = i + 1
         Loop
 
@@ -428,6 +433,8 @@ Public Class Form1
     ''' in FrmtTbl, the row's own stored name included.
     ''' </summary>
     Private Sub DataGridView5_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView5.CellValueChanged
+        ' DGV5KoshinMuyo = 1 while FormatDGV5Disp adds rows, which raises this event too.
+        If DGV5KoshinMuyo = 1 Then Exit Sub
         Dim DRow As DataGridViewRow
         Dim Dr As System.Data.OleDb.OleDbDataReader
         Dim SQLStr As String
@@ -531,7 +538,9 @@ Public Class Form1
         If RowCnt = 0 Then
             DataGridView3.Rows.Clear()
             MemoID = ""
+            DGV3KoshinMuyo = 1
             DataGridView3.Rows.Add(MemoID, "1", "", "", "", False)
+            DGV3KoshinMuyo = 0
 
             MemoSelfUpSign = 1
             TextBox4.Text = ""
@@ -564,7 +573,9 @@ Public Class Form1
             ElseIf (RowCnt.ToString).Length - SnkiNo.Length = 5 Then
                 SnkiNo = "      " & SnkiNo
             End If
+            DGV3KoshinMuyo = 1
             DataGridView3.Rows.Add(Dr.GetString(0), SnkiNo, Dr.GetString(1), Dr.GetString(2), Dr.GetString(3), Dr.GetValue(4))
+            DGV3KoshinMuyo = 0
             i = i + 1
         Loop
 
