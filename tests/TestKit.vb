@@ -30,6 +30,19 @@ Public Module TestKit
         End Using
     End Function
 
+    ''' <summary>Adds a row to a table of the file, all columns given in order.</summary>
+    Public Sub Row(path As String, table As String, ParamArray values As Object())
+        Using cn As New SqliteConnection("Data Source=" & path)
+            cn.Open()
+            Using Com As New SqliteCommand("INSERT INTO " & table & " VALUES(" & String.Join(",", values.Select(Function(v) "?")) & ")", cn)
+                For Each v As Object In values
+                    Com.Parameters.Add(New SqliteParameter With {.Value = v})
+                Next
+                Com.ExecuteNonQuery()
+            End Using
+        End Using
+    End Sub
+
     ''' <summary>A new registry key, licensed through LINOFrm as a user does it, pointing at db.</summary>
     Public Sub NewRegistry(Optional db As String = "")
         Registry.CurrentUser.DeleteSubKeyTree(Key, False)
@@ -54,13 +67,30 @@ Public Module TestKit
         End Set
     End Property
 
+    Private Watchdog As Timer
+    Private Answerings As Integer
+    Private ReadOnly Unexpected As New List(Of String)
+
     ''' <summary>
     ''' Shows the main window as the start does; answers go to the windows that come up (see
-    ''' Answering). Returns the texts of the messages shown.
+    ''' Answering). Returns the texts of the messages shown. Until CloseAll, a window that comes up
+    ''' modally outside Answering is closed and fails the test there, rather than hanging it.
     ''' </summary>
     Public Function Start(ByRef main As Form1, ParamArray answers As Object()) As List(Of String)
         Dim f As Form1 = Global.TalveTix.My.MyProject.Forms.Form1
         main = f
+        If Watchdog Is Nothing Then
+            Watchdog = New Timer With {.Interval = 200}
+            AddHandler Watchdog.Tick,
+                Sub()
+                    If Answerings > 0 Then Exit Sub
+                    For Each d As Form In Application.OpenForms.Cast(Of Form).Where(Function(w) w.Modal AndAlso w.Visible).ToList()
+                        Unexpected.Add(Describe(d))
+                        d.Close()
+                    Next
+                End Sub
+            Watchdog.Start()
+        End If
         Return Answering(Sub() f.Show(), answers)
     End Function
 
@@ -70,13 +100,23 @@ Public Module TestKit
             f.Close()
         Next
         Application.DoEvents()
+        If Watchdog IsNot Nothing Then Watchdog.Dispose()
+        Watchdog = Nothing
+        Dim missed As String = String.Join(", ", Unexpected)
+        Unexpected.Clear()
+        If missed <> "" Then Throw New Xunit.Sdk.XunitException("Windows left unanswered: " & missed)
     End Sub
+
+    Private Function Describe(d As Form) As String
+        If d.GetType().Name <> "MessageBoxForm" Then Return d.GetType().Name
+        Return CStr(d.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(d))
+    End Function
 
     ''' <summary>
     ''' Runs act while a user answers each window that comes up modally, in order: a DialogResult
     ''' answers a message box, an Action(Of Form) acts on any other window. Past the answers given, a
-    ''' message box gets its default button and another window is closed, so no test hangs.
-    ''' Returns the texts of the message boxes shown.
+    ''' message box gets its default button and another window is closed. Returns the texts of the
+    ''' message boxes shown.
     ''' </summary>
     Public Function Answering(act As Action, ParamArray answers As Object()) As List(Of String)
         Dim shown As New List(Of String)
@@ -94,7 +134,7 @@ Public Module TestKit
                             If Not f.Modal OrElse Not f.Visible OrElse Not seen.Add(f) Then Continue For
                             Dim answer As Object = If(pending.Count > 0, pending.Dequeue(), Nothing)
                             If f.GetType().Name = "MessageBoxForm" Then
-                                shown.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f)))
+                                shown.Add(Describe(f))
                                 f.DialogResult = If(TypeOf answer Is DialogResult, CType(answer, DialogResult), DialogResult.OK)
                             ElseIf TypeOf answer Is Action(Of Form) Then
                                 watching(Sub() CType(answer, Action(Of Form))(f))
@@ -110,8 +150,22 @@ Public Module TestKit
                     t.Dispose()
                 End Try
             End Sub
-        watching(act)
+        Answerings += 1
+        Try
+            watching(act)
+        Finally
+            Answerings -= 1
+        End Try
         Return shown
+    End Function
+
+    ''' <summary>A user's answer to a file dialog: types the path as its file name and presses its button.</summary>
+    Public Function ChooseFile(dialog As FileDialog, path As String) As Action(Of Form)
+        Return Sub(d)
+                   Dim field = Function(name As String) GetType(FileDialog).GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(dialog)
+                   CType(field("fileNameComboBox"), ComboBox).Text = path
+                   CType(field("openSaveButton"), Button).PerformClick()
+               End Sub
     End Function
 
     ''' <summary>Raises a control's event as Windows Forms does, through its On... method.</summary>
