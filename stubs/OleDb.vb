@@ -10,7 +10,8 @@ Namespace System.Data.OleDb
         Friend Sqlite As SqliteConnection
 
         ''' <summary>
-        ''' Opens the file named by Data Source; a file that does not exist fails, as with Jet.
+        ''' Opens the file named by Data Source. As with Jet, a file that does not exist or is not a
+        ''' database fails here rather than at the first query.
         ''' </summary>
         Public Sub Open()
             Dim builder As New Common.DbConnectionStringBuilder()
@@ -19,6 +20,12 @@ Namespace System.Data.OleDb
             builder.TryGetValue("Data Source", path)
             Sqlite = New SqliteConnection("Data Source=" & CStr(path) & ";FailIfMissing=True")
             Sqlite.Open()
+            Try
+                Call New SqliteCommand("PRAGMA schema_version", Sqlite).ExecuteScalar()
+            Catch
+                Sqlite.Close()
+                Throw
+            End Try
         End Sub
 
         Public Sub Close()

@@ -77,6 +77,8 @@ Public Module TestKit
     ''' modally outside Answering is closed and fails the test there, rather than hanging it.
     ''' </summary>
     Public Function Start(ByRef main As Form1, ParamArray answers As Object()) As List(Of String)
+        ' Takes the quit that Application.Exit leaves behind, which would end the next dialog at once.
+        Application.DoEvents()
         Dim f As Form1 = Global.TalveTix.My.MyProject.Forms.Form1
         main = f
         If Watchdog Is Nothing Then
@@ -99,7 +101,6 @@ Public Module TestKit
         For Each f As Form In Application.OpenForms.Cast(Of Form).Reverse().ToList()
             f.Close()
         Next
-        Application.DoEvents()
         If Watchdog IsNot Nothing Then Watchdog.Dispose()
         Watchdog = Nothing
         Dim missed As String = String.Join(", ", Unexpected)
@@ -114,9 +115,9 @@ Public Module TestKit
 
     ''' <summary>
     ''' Runs act while a user answers each window that comes up modally, in order: a DialogResult
-    ''' answers a message box, an Action(Of Form) acts on any other window. Past the answers given, a
-    ''' message box gets its default button and another window is closed. Returns the texts of the
-    ''' message boxes shown.
+    ''' answers a message box, an Action(Of Form) acts on any other window, which is closed if the
+    ''' action leaves it open. Past the answers given, a message box gets its default button and
+    ''' another window is closed. Returns the texts of the message boxes shown.
     ''' </summary>
     Public Function Answering(act As Action, ParamArray answers As Object()) As List(Of String)
         Dim shown As New List(Of String)
@@ -138,6 +139,7 @@ Public Module TestKit
                                 f.DialogResult = If(TypeOf answer Is DialogResult, CType(answer, DialogResult), DialogResult.OK)
                             ElseIf TypeOf answer Is Action(Of Form) Then
                                 watching(Sub() CType(answer, Action(Of Form))(f))
+                                If f.DialogResult = DialogResult.None Then f.Close()
                             Else
                                 f.Close()
                             End If
