@@ -651,7 +651,9 @@ Public Class Form1
             SQLBun = "UPDATE MemoTbl SET SKTime = '" & GdTime & "', MemoName = '" & ApolosEsc(DRow.Cells(3).Value) & "' , RFU = "
             SQLBun = SQLBun & Btitle & " WHERE MemoID = '" & ApolosEsc(MemoID) & "'"
             RInfoDBAccess()
+            DGV3KoshinMuyo = 1
             DRow.Cells(2).Value = GdTime
+            DGV3KoshinMuyo = 0
         End If
         Label33.Text = DRow.Cells(3).Value.ToString
     End Sub
