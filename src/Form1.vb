@@ -212,11 +212,11 @@ Public Class Form1
         ' For an empty table, one placeholder row with a fresh ID lets the user type the first
         ' format. That ID has no table row yet, so DataGridView5_CellValueChanged inserts it.
         If RowCnt = 0 Then
+            DGV5KoshinMuyo = 1
             DataGridView5.Rows.Clear()
             ' IDs are local time as yyyyMMddHHmmss and have a fixed width, so ORDER BY FrmtID
             ' sorts by creation time. Two rows created within the same second get the same ID.
             FrmtID = DateTime.Now.ToString("yyyyMMddHHmmss")
-            DGV5KoshinMuyo = 1
             DataGridView5.Rows.Add(FrmtID, "1", "", "", "", "", "", "")
             DGV5KoshinMuyo = 0
 
@@ -236,6 +236,7 @@ Public Class Form1
             Exit Sub
         End Try
 
+        DGV5KoshinMuyo = 1
         DataGridView5.Rows.Clear()
         Dim i As Integer = 0
         Do While Dr.Read
@@ -254,11 +255,10 @@ Public Class Form1
             ElseIf (RowCnt.ToString).Length - FrmtNo.Length = 5 Then
                 FrmtNo = "      " & FrmtNo
             End If
-            DGV5KoshinMuyo = 1
             DataGridView5.Rows.Add(Dr.GetString(0), FrmtNo, Dr.GetString(1), Dr.GetString(2), Dr.GetString(3), Dr.GetString(4), Dr.GetString(5), Dr.GetString(6))
-            DGV5KoshinMuyo = 0
             i = i + 1
         Loop
+        DGV5KoshinMuyo = 0
 
         ' CntCellIndex must be below the number of rows read here, or Rows(CntCellIndex) throws.
         CntCellIndex = Ci
@@ -433,8 +433,17 @@ Public Class Form1
     ''' in FrmtTbl, the row's own stored name included.
     ''' </summary>
     Private Sub DataGridView5_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView5.CellValueChanged
-        ' DGV5KoshinMuyo = 1 while FormatDGV5Disp adds rows, which raises this event too.
+        ' DGV5KoshinMuyo = 1 while FormatDGV5Disp refills the grid, which raises this event too.
         If DGV5KoshinMuyo = 1 Then Exit Sub
+        ' Mono raises this for the new-row line before the line becomes a real row, while its value
+        ' still reads empty; the edit is handled again once it is a row.
+        If e.RowIndex = DataGridView5.NewRowIndex Then
+            BeginInvoke(New Action(Sub()
+                                       DataGridView5.CurrentCell = DataGridView5.Rows(e.RowIndex).Cells(e.ColumnIndex)
+                                       DataGridView5_CellValueChanged(sender, e)
+                                   End Sub))
+            Exit Sub
+        End If
         Dim DRow As DataGridViewRow
         Dim Dr As System.Data.OleDb.OleDbDataReader
         Dim SQLStr As String
@@ -536,9 +545,9 @@ Public Class Form1
         End Try
 
         If RowCnt = 0 Then
+            DGV3KoshinMuyo = 1
             DataGridView3.Rows.Clear()
             MemoID = ""
-            DGV3KoshinMuyo = 1
             DataGridView3.Rows.Add(MemoID, "1", "", "", "", False)
             DGV3KoshinMuyo = 0
 
@@ -557,6 +566,7 @@ Public Class Form1
             DBSelectErrorMsg(SQLStr, ex.Message)
             Exit Sub
         End Try
+        DGV3KoshinMuyo = 1
         DataGridView3.Rows.Clear()
         Dim i As Integer = 0
         Do While Dr.Read
@@ -573,11 +583,10 @@ Public Class Form1
             ElseIf (RowCnt.ToString).Length - SnkiNo.Length = 5 Then
                 SnkiNo = "      " & SnkiNo
             End If
-            DGV3KoshinMuyo = 1
             DataGridView3.Rows.Add(Dr.GetString(0), SnkiNo, Dr.GetString(1), Dr.GetString(2), Dr.GetString(3), Dr.GetValue(4))
-            DGV3KoshinMuyo = 0
             i = i + 1
         Loop
+        DGV3KoshinMuyo = 0
 
         ' Restored after refilling for the same reason as CntCellIndex in FormatDGV5Disp.
         CntCellIndexM = Ci
@@ -618,6 +627,15 @@ Public Class Form1
     Private Sub DataGridView3_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView3.CellValueChanged
 
         If DGV3KoshinMuyo = 1 Then Exit Sub
+        ' Mono raises this for the new-row line before the line becomes a real row, while its value
+        ' still reads empty; the edit is handled again once it is a row.
+        If e.RowIndex = DataGridView3.NewRowIndex Then
+            BeginInvoke(New Action(Sub()
+                                       DataGridView3.CurrentCell = DataGridView3.Rows(e.RowIndex).Cells(e.ColumnIndex)
+                                       DataGridView3_CellValueChanged(sender, e)
+                                   End Sub))
+            Exit Sub
+        End If
 
         Dim DRow As DataGridViewRow
         Dim Btitle As Boolean

@@ -2,13 +2,15 @@ Imports System.Data.OleDb            '<---忘れずに必ず追加！！
 
 Public Class Form9
     ''' <summary>
-    ''' Set to 1 while code writes cells, so CellValueChanged skips saving them.
+    ''' Set to 1 while code writes cells, so CellValueChanged skips saving them. It starts at 1 until
+    ''' the first load, because the empty grid reports its new-row line as deleted when it is created.
     ''' </summary>
-    Dim DGV5KoshinTyu As Integer = 0
+    Dim DGV5KoshinTyu As Integer = 1
     Dim Com As OleDbCommand
 
     Private Sub Form9_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Call DGV5Disp()
+        DGV5KoshinTyu = 0
 
     End Sub
 
@@ -86,7 +88,15 @@ Public Class Form9
     Private Sub DataGridView5_CellValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView5.CellValueChanged
         'このイベントは画面表示時にも発生するので、プログラム更新中は以降を飛ばす
         If DGV5KoshinTyu = 1 Then Exit Sub
-
+        ' Mono raises this for the new-row line before the line becomes a real row, while its value
+        ' still reads empty; the edit is handled again once it is a row.
+        If e.RowIndex = DataGridView5.NewRowIndex Then
+            BeginInvoke(New Action(Sub()
+                                       DataGridView5.CurrentCell = DataGridView5.Rows(e.RowIndex).Cells(e.ColumnIndex)
+                                       DataGridView5_CellValueChanged(sender, e)
+                                   End Sub))
+            Exit Sub
+        End If
 
         DGV5KoshinTyu = 1
         Try
@@ -136,6 +146,7 @@ Public Class Form9
         Dim Rec As DataGridViewRow
         Dim KensuCnt As Integer = 0
 
+        If DGV5KoshinTyu = 1 Then Exit Sub
         strShiteiSQL = "Select * From MailAdTbl"
         Try
             Com = New OleDbCommand(strShiteiSQL, Form1.cn)

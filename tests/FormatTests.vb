@@ -23,7 +23,7 @@ Public Class FormatTests
     End Function
 
     <Fact>
-    Public Sub ANameAddsAFormatToBothListsAndARenameIsCarriedIntoTheReports()
+    Public Sub NamesAddFormatsToBothListsAndARenameIsCarriedIntoTheReports()
         Row(db, "NippoTbl", "1", "", "2026/12/15", "報告", "日報", "", "", "", "", "")
         Row(db, "GeppoTbl", "1", "", "2026/12", "月報", "日報", "", "", "", "", "")
         Open()
@@ -34,6 +34,8 @@ Public Class FormatTests
         Assert.Equal({"業務日報"}, f.ComboBox1.Items.Cast(Of String))
         Assert.Equal(1L, Sql(db, "Select Count(*) From FrmtTbl"))
         Assert.Equal("業務日報", Sql(db, "Select UsedFrmt From NippoTbl"))
+        TypeIn(f.DataGridView5, 1, 3, "週報")
+        Assert.Equal({"業務日報", "週報"}, f.ComboBox1.Items.Cast(Of String))
         Assert.Equal("業務日報", Sql(db, "Select UsedFrmt From GeppoTbl"))
     End Sub
 

@@ -38,6 +38,8 @@ Public Class MemoTests
         Assert.Equal(True, Sql(db, "Select RFU From MemoTbl"))
         Assert.Equal("牛乳", Sql(db, "Select Content From MemoTbl"))
         Assert.Equal("買い物", f.Label33.Text)
+        TypeIn(f.DataGridView3, 1, 3, "会議")
+        Assert.Equal(2L, Sql(db, "Select Count(*) From MemoTbl WHERE MemoName IN ('買い物', '会議')"))
     End Sub
 
     <Fact>

@@ -170,6 +170,15 @@ Public Module TestKit
                End Sub
     End Function
 
+    ''' <summary>Types text into a grid cell as a user does: edit, type, and leave the cell.</summary>
+    Public Sub TypeIn(grid As DataGridView, row As Integer, column As Integer, text As String)
+        grid.CurrentCell = grid.Rows(row).Cells(column)
+        grid.BeginEdit(True)
+        grid.EditingControl.Text = text
+        grid.EndEdit()
+        Application.DoEvents()
+    End Sub
+
     ''' <summary>Raises a control's event as Windows Forms does, through its On... method.</summary>
     Public Sub Raise(control As Object, name As String, e As EventArgs)
         control.GetType().GetMethod("On" & name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public, Nothing, {e.GetType()}, Nothing).Invoke(control, {e})
