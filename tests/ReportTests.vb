@@ -105,6 +105,22 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub ReportLookupListsTheStoredReportsAndShowsTheOneClicked()
+        Row(db, "NippoTbl", "1", "", "2026/12/14", "14日の日報", "日報", "", "", "", "", "")
+        Row(db, "NippoTbl", "2", "", "2026/12/15", "15日の週報", "週報", "", "", "", "", "")
+        Row(db, "NippoTbl", "3", "", "2026/12/16", "", "日報", "", "", "", "", "")
+        Start(f)
+        f.Button5.PerformClick()
+        Dim look As Form2 = Application.OpenForms.OfType(Of Form2).Single()
+        Assert.Equal({"2026/12/15 週報", "2026/12/14 日報"}, look.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(0).Value) & " " & CStr(r.Cells(1).Value)))
+        Raise(look.DataGridView1, "CellClick", New DataGridViewCellEventArgs(0, 1))
+        Assert.Equal("14日の日報", look.TextBox1.Text)
+        Assert.True(look.TextBox1.ReadOnly)
+        look.Button1.PerformClick()
+        Assert.False(look.Visible)
+    End Sub
+
+    <Fact>
     Public Sub TheClockShowsTheTimeEverySecond()
         Start(f)
         Raise(f.Timer1, "Tick", EventArgs.Empty)
