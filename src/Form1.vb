@@ -435,15 +435,7 @@ Public Class Form1
     Private Sub DataGridView5_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView5.CellValueChanged
         ' DGV5KoshinMuyo = 1 while FormatDGV5Disp refills the grid, which raises this event too.
         If DGV5KoshinMuyo = 1 Then Exit Sub
-        ' Mono raises this for the new-row line before the line becomes a real row, while its value
-        ' still reads empty; the edit is handled again once it is a row.
-        If e.RowIndex = DataGridView5.NewRowIndex Then
-            BeginInvoke(New Action(Sub()
-                                       DataGridView5.CurrentCell = DataGridView5.Rows(e.RowIndex).Cells(e.ColumnIndex)
-                                       DataGridView5_CellValueChanged(sender, e)
-                                   End Sub))
-            Exit Sub
-        End If
+        If NewRowLater(DataGridView5, e, AddressOf DataGridView5_CellValueChanged) Then Exit Sub
         Dim DRow As DataGridViewRow
         Dim Dr As System.Data.OleDb.OleDbDataReader
         Dim SQLStr As String
@@ -627,15 +619,7 @@ Public Class Form1
     Private Sub DataGridView3_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView3.CellValueChanged
 
         If DGV3KoshinMuyo = 1 Then Exit Sub
-        ' Mono raises this for the new-row line before the line becomes a real row, while its value
-        ' still reads empty; the edit is handled again once it is a row.
-        If e.RowIndex = DataGridView3.NewRowIndex Then
-            BeginInvoke(New Action(Sub()
-                                       DataGridView3.CurrentCell = DataGridView3.Rows(e.RowIndex).Cells(e.ColumnIndex)
-                                       DataGridView3_CellValueChanged(sender, e)
-                                   End Sub))
-            Exit Sub
-        End If
+        If NewRowLater(DataGridView3, e, AddressOf DataGridView3_CellValueChanged) Then Exit Sub
 
         Dim DRow As DataGridViewRow
         Dim Btitle As Boolean
@@ -789,6 +773,19 @@ Public Class Form1
             CheckString = CheckString.Replace("'", "''")
         End If
     End Sub
+    ''' <summary>
+    ''' Mono raises a grid's CellValueChanged for its new-row line before the line becomes a real row,
+    ''' while the value still reads empty. There this returns True and runs the handler again, on the
+    ''' same cell, once the line is a row.
+    ''' </summary>
+    Public Shared Function NewRowLater(ByVal Grid As DataGridView, ByVal e As DataGridViewCellEventArgs, ByVal Handler As DataGridViewCellEventHandler) As Boolean
+        If e.RowIndex <> Grid.NewRowIndex Then Return False
+        Grid.BeginInvoke(New Action(Sub()
+                                        Grid.CurrentCell = Grid.Rows(e.RowIndex).Cells(e.ColumnIndex)
+                                        Handler(Grid, e)
+                                    End Sub))
+        Return True
+    End Function
     Private Function ApolosEsc(ByVal EscValue As Object) As String
         Dim EscString As String = EscValue & ""
         ApolosCheck(EscString)

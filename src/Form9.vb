@@ -88,15 +88,7 @@ Public Class Form9
     Private Sub DataGridView5_CellValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView5.CellValueChanged
         'このイベントは画面表示時にも発生するので、プログラム更新中は以降を飛ばす
         If DGV5KoshinTyu = 1 Then Exit Sub
-        ' Mono raises this for the new-row line before the line becomes a real row, while its value
-        ' still reads empty; the edit is handled again once it is a row.
-        If e.RowIndex = DataGridView5.NewRowIndex Then
-            BeginInvoke(New Action(Sub()
-                                       DataGridView5.CurrentCell = DataGridView5.Rows(e.RowIndex).Cells(e.ColumnIndex)
-                                       DataGridView5_CellValueChanged(sender, e)
-                                   End Sub))
-            Exit Sub
-        End If
+        If Form1.NewRowLater(DataGridView5, e, AddressOf DataGridView5_CellValueChanged) Then Exit Sub
 
         DGV5KoshinTyu = 1
         Try
