@@ -40,16 +40,10 @@ Public Class ListTests
 
     <Fact>
     Public Sub ADeletedReportGoesAfterYesAndComesBackAfterNo()
-        Dim delete = Sub(answer As DialogResult) Answering(
-            Sub()
-                Dim r As DataGridViewRow = f.DataGridView1.Rows(1)
-                f.DataGridView1.Rows.Remove(r)
-                Raise(f.DataGridView1, "UserDeletedRow", New DataGridViewRowEventArgs(r))
-            End Sub, answer)
-        delete(DialogResult.No)
+        DeleteRow(f.DataGridView1, 1, DialogResult.No)
         Assert.Equal({"2026/12/16 週報", "2026/12/15 日報"}, Listed())
         Assert.Equal(1L, Sql(db, "Select Count(*) From NippoTbl WHERE NippoID = '1'"))
-        delete(DialogResult.Yes)
+        DeleteRow(f.DataGridView1, 1, DialogResult.Yes)
         Assert.Equal(0L, Sql(db, "Select Count(*) From NippoTbl WHERE NippoID = '1'"))
         Assert.Equal(1L, Sql(db, "Select Count(*) From NippoTbl WHERE NippoID = '2'"))
     End Sub

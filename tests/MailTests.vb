@@ -43,15 +43,9 @@ Public Class MailTests
         Dim w As Form9 = OpenAddresses()
         Assert.Equal(" 1", w.DataGridView5.Rows(0).Cells(1).Value)
         Assert.Equal("10", w.DataGridView5.Rows(9).Cells(1).Value)
-        Dim delete = Function(answer As DialogResult) Answering(
-            Sub()
-                Dim r As DataGridViewRow = w.DataGridView5.Rows(0)
-                w.DataGridView5.Rows.Remove(r)
-                Raise(w.DataGridView5, "UserDeletedRow", New DataGridViewRowEventArgs(r))
-            End Sub, answer)
-        Assert.Equal({"サイトMailAd「user10@example.jp」を削除しますか？"}, delete(DialogResult.No))
+        Assert.Equal({"サイトMailAd「user10@example.jp」を削除しますか？"}, DeleteRow(w.DataGridView5, 0, DialogResult.No))
         Assert.Equal(11, w.DataGridView5.RowCount)
-        delete(DialogResult.Yes)
+        DeleteRow(w.DataGridView5, 0, DialogResult.Yes)
         Assert.Equal(0L, Sql(db, "Select Count(*) From MailAdTbl WHERE Srno = '10'"))
         Assert.Equal(9L, Sql(db, "Select Count(*) From MailAdTbl"))
     End Sub

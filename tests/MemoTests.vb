@@ -62,12 +62,7 @@ Public Class MemoTests
         Memo("1", "買い物", "", False)
         Memo("2", "会議", "", False)
         Open()
-        Dim shown = Answering(
-            Sub()
-                Dim r As DataGridViewRow = f.DataGridView3.Rows(0)
-                f.DataGridView3.Rows.Remove(r)
-                Raise(f.DataGridView3, "UserDeletedRow", New DataGridViewRowEventArgs(r))
-            End Sub, DialogResult.Yes)
+        Dim shown = DeleteRow(f.DataGridView3, 0, DialogResult.Yes)
         Assert.Equal({"メモ「買い物」を削除しますか？"}, shown)
         Assert.Equal("会議", Sql(db, "Select MemoName From MemoTbl"))
     End Sub

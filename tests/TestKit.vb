@@ -179,6 +179,16 @@ Public Module TestKit
         Application.DoEvents()
     End Sub
 
+    ''' <summary>Deletes a grid row as a user does, answering the question that follows.</summary>
+    Public Function DeleteRow(grid As DataGridView, row As Integer, answer As DialogResult) As List(Of String)
+        Return Answering(
+            Sub()
+                Dim r As DataGridViewRow = grid.Rows(row)
+                grid.Rows.Remove(r)
+                Raise(grid, "UserDeletedRow", New DataGridViewRowEventArgs(r))
+            End Sub, answer)
+    End Function
+
     ''' <summary>Raises a control's event as Windows Forms does, through its On... method.</summary>
     Public Sub Raise(control As Object, name As String, e As EventArgs)
         control.GetType().GetMethod("On" & name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public, Nothing, {e.GetType()}, Nothing).Invoke(control, {e})
