@@ -394,6 +394,8 @@ Public Class Form1
         Dim i As Integer = 0
         Dim FindSgin As Integer = 0
 
+        ' Mono raises this event from the refill's Rows.Clear too.
+        If DGV5KoshinMuyo = 1 Then Exit Sub
         SQLStr = "Select * From FrmtTbl"
         Try
             Com = New System.Data.OleDb.OleDbCommand(SQLStr, cn)
@@ -670,6 +672,7 @@ Public Class Form1
         Dim i As Integer = 0
         Dim FindSgin As Integer = 0
 
+        If DGV3KoshinMuyo = 1 Then Exit Sub
         SQLStr = "Select * From MemoTbl"
         Try
             Com = New System.Data.OleDb.OleDbCommand(SQLStr, cn)
@@ -786,6 +789,25 @@ Public Class Form1
                                     End Sub))
         Return True
     End Function
+    ''' <summary>
+    ''' Mono's Delete key removes the selected rows without raising UserDeletedRow. Pressed with rows
+    ''' selected, this runs the grid's handler once they are gone. Where the grid raises the event
+    ''' as well, the handler's second run finds nothing left to delete.
+    ''' </summary>
+    Public Shared Sub DeletedLater(ByVal Grid As DataGridView, ByVal e As KeyEventArgs, ByVal Handler As DataGridViewRowEventHandler)
+        If e.KeyCode <> Keys.Delete OrElse Grid.SelectedRows.Count = 0 Then Exit Sub
+        Dim Row As DataGridViewRow = Grid.SelectedRows(0)
+        Grid.BeginInvoke(New Action(Sub() Handler(Grid, New DataGridViewRowEventArgs(Row))))
+    End Sub
+    Private Sub DataGridView1_KeyDown(sender As Object, e As KeyEventArgs) Handles DataGridView1.KeyDown
+        DeletedLater(DataGridView1, e, AddressOf DataGridView1_UserDeletedRow)
+    End Sub
+    Private Sub DataGridView3_KeyDown(sender As Object, e As KeyEventArgs) Handles DataGridView3.KeyDown
+        DeletedLater(DataGridView3, e, AddressOf DataGridView3_UserDeletedRow)
+    End Sub
+    Private Sub DataGridView5_KeyDown(sender As Object, e As KeyEventArgs) Handles DataGridView5.KeyDown
+        DeletedLater(DataGridView5, e, AddressOf DataGridView5_UserDeletedRow)
+    End Sub
     Private Function ApolosEsc(ByVal EscValue As Object) As String
         Dim EscString As String = EscValue & ""
         ApolosCheck(EscString)

@@ -175,6 +175,10 @@ Public Class Form9
 
     End Sub
 
+    Private Sub DataGridView5_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles DataGridView5.KeyDown
+        Form1.DeletedLater(DataGridView5, e, AddressOf DataGridView5_UserDeletedRow)
+    End Sub
+
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         '終了
         Me.Close()

@@ -58,10 +58,12 @@ Public Class MemoTests
     End Sub
 
     <Fact>
-    Public Sub ADeletedMemoGoesAfterYes()
+    Public Sub ADeletedMemoGoesAfterYesAndComesBackAfterNo()
         Memo("1", "買い物", "", False)
         Memo("2", "会議", "", False)
         Open()
+        Assert.Equal({"メモ「会議」を削除しますか？"}, DeleteRow(f.DataGridView3, 1, DialogResult.No))
+        Assert.Equal("会議", f.DataGridView3.Rows(1).Cells(3).Value)
         Dim shown = DeleteRow(f.DataGridView3, 0, DialogResult.Yes)
         Assert.Equal({"メモ「買い物」を削除しますか？"}, shown)
         Assert.Equal("会議", Sql(db, "Select MemoName From MemoTbl"))

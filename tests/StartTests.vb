@@ -79,11 +79,19 @@ Public Class StartTests
     End Sub
 
     <Fact>
-    Public Sub ADatabaseThatCannotBeOpenedShowsTheOpenError()
+    Public Sub ADatabaseThatCannotBeOpenedShowsTheOpenErrorAndAnotherLoadsWithoutAQuestion()
         NewRegistry("/tmp/no-such-folder/ActInfo.mdb")
         Dim f As Form1 = Nothing
         Dim shown = Start(f)
         Assert.StartsWith("データベースオープンエラー：", shown.Single())
         Assert.True(f.Visible)
+        Dim db As String = NewDatabase()
+        Row(db, "FrmtTbl", "1", "", "日報", "", "", "", "", "", "", "", "", "")
+        Row(db, "FrmtTbl", "2", "", "週報", "", "", "", "", "", "", "", "", "")
+        f.TabControl1.SelectedTab = f.TabPage5
+        shown = Answering(Sub() f.Button8.PerformClick(), ChooseFile(f.OpenFileDialog1, db))
+        Assert.Equal({"活動管理帳情報の格納パス設定が完了しました。"}, shown)
+        Assert.Equal(2L, Sql(db, "Select Count(*) From FrmtTbl"))
+        Assert.Equal({"日報", "週報", Nothing}, f.DataGridView5.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(3).Value))
     End Sub
 End Class

@@ -179,15 +179,30 @@ Public Module TestKit
         Application.DoEvents()
     End Sub
 
-    ''' <summary>Deletes a grid row as a user does, answering the question that follows.</summary>
+    ''' <summary>
+    ''' Deletes a grid row as a user does: a click on its row header, then Delete; answers the
+    ''' question that follows.
+    ''' </summary>
     Public Function DeleteRow(grid As DataGridView, row As Integer, answer As DialogResult) As List(Of String)
         Return Answering(
             Sub()
-                Dim r As DataGridViewRow = grid.Rows(row)
-                grid.Rows.Remove(r)
-                Raise(grid, "UserDeletedRow", New DataGridViewRowEventArgs(r))
+                Dim r As Rectangle = grid.GetRowDisplayRectangle(row, True)
+                Dim at As New IntPtr((r.Top + r.Height \ 2) << 16 Or grid.RowHeadersWidth \ 2)
+                grid.WindowTarget.OnMessage(Message.Create(grid.Handle, &H201, New IntPtr(1), at))
+                grid.WindowTarget.OnMessage(Message.Create(grid.Handle, &H202, IntPtr.Zero, at))
+                Press(grid, Keys.Delete)
             End Sub, answer)
     End Function
+
+    ''' <summary>
+    ''' Presses a key on a control as the message loop hands it on: to the pre-processing first, and
+    ''' then, unless that took it, to the control's window.
+    ''' </summary>
+    Public Sub Press(control As Control, key As Keys)
+        Dim m As Message = Message.Create(control.Handle, &H100, New IntPtr(key), IntPtr.Zero)
+        If control.PreProcessControlMessage(m) <> PreProcessControlState.MessageProcessed Then control.WindowTarget.OnMessage(m)
+        Application.DoEvents()
+    End Sub
 
     ''' <summary>Raises a control's event as Windows Forms does, through its On... method.</summary>
     Public Sub Raise(control As Object, name As String, e As EventArgs)
