@@ -264,6 +264,7 @@ Public Class Form1
         CntCellIndex = Ci
         DataGridView5.Rows(0).Selected = False
         DataGridView5.Rows(CntCellIndex).Cells(3).Selected = True
+        DataGridView5.CurrentCell = DataGridView5.Rows(CntCellIndex).Cells(3)
         ' FmtSelfUpSign = 1 keeps TextBox11_TextChanged from treating this load as an edit.
         FmtSelfUpSign = 1
         TextBox11.Text = DataGridView5.Rows(CntCellIndex).Cells(4).Value.ToString
@@ -512,7 +513,13 @@ Public Class Form1
             NippoDGV1Disp("全ての報告書")
         End If
 
-        FormatDGV5Disp()
+        ' The refill waits until the grid has finished committing the edit and moving on, and then
+        ' shows the edited row.
+        Dim Ci As Integer = CntCellIndex
+        BeginInvoke(New Action(Sub()
+                                   CntCellIndex = Ci
+                                   FormatDGV5Disp()
+                               End Sub))
 
         Label18.Text = DRow.Cells(3).Value.ToString
 
@@ -1360,11 +1367,11 @@ Public Class Form1
             TukiMokuhyouOutput()
             NenMokuhyouOutput()
             NippoDGV1Disp("全ての報告書")
+            CntCellIndex = 0
             FormatDGV5Disp()
 
             TextBox3.Text = ActInfoPath
 
-            CntCellIndex = 0
             CntCellIndexM = 0
             MemoDGV3Disp()
             FukiDasiGamen()

@@ -17,9 +17,26 @@ Public Class FormatTests
         f.TabControl1.SelectedTab = f.TabPage5
     End Sub
 
+    Private Sub Formats(ParamArray names As String())
+        For i As Integer = 0 To names.Length - 1
+            Row(db, "FrmtTbl", (i + 1).ToString(), "", names(i), "", "", "", "", "", "", "", "", "")
+        Next
+    End Sub
+
+    ''' <summary>Types a name into the grid and commits it with Return, as a user does.</summary>
+    Private Sub Enter(row As Integer, text As String)
+        f.DataGridView5.CurrentCell = f.DataGridView5.Rows(row).Cells(3)
+        f.DataGridView5.BeginEdit(True)
+        f.DataGridView5.EditingControl.Text = text
+        Press(f.DataGridView5.EditingControl, Keys.Return)
+    End Sub
+
     Private Function Name(row As Integer, text As String) As List(Of String)
         f.DataGridView5.CurrentCell = f.DataGridView5.Rows(row).Cells(3)
-        Return Answering(Sub() f.DataGridView5.Rows(row).Cells(3).Value = text)
+        Return Answering(Sub()
+                             f.DataGridView5.Rows(row).Cells(3).Value = text
+                             Application.DoEvents()
+                         End Sub)
     End Function
 
     <Fact>
@@ -40,6 +57,16 @@ Public Class FormatTests
     End Sub
 
     <Fact>
+    Public Sub ARenameCommittedWithReturnIsSavedAndTheProgramRunsOn()
+        Formats("日報A", "Weekly")
+        Open()
+        Enter(0, "Daily")
+        Assert.Equal("Daily", Sql(db, "Select FrmtName From FrmtTbl WHERE FrmtID = '1'"))
+        Assert.Equal("Daily", f.DataGridView5.Rows(0).Cells(3).Value)
+        Assert.Equal({"Daily", "Weekly"}, f.ComboBox1.Items.Cast(Of String))
+    End Sub
+
+    <Fact>
     Public Sub AnEmptyOrDuplicateNameIsRefused()
         Row(db, "FrmtTbl", "1", "", "日報", "", "", "", "", "", "", "", "", "")
         Row(db, "FrmtTbl", "2", "", "週報", "", "", "", "", "", "", "", "", "")
@@ -50,13 +77,19 @@ Public Class FormatTests
     End Sub
 
     <Fact>
-    Public Sub TheTemplateIsSavedWhenLeft()
-        Row(db, "FrmtTbl", "1", "", "日報", "", "", "", "", "", "", "", "", "")
+    Public Sub TheTemplateOfAFormatJustAddedIsSavedIntoItAtEachEdit()
+        Formats("日報A", "Weekly")
         Open()
-        f.DataGridView5.CurrentCell = f.DataGridView5.Rows(0).Cells(3)
-        f.TextBox11.Text = "■#YYYY/MM/DD# の報告"
-        Raise(f.TextBox11, "Leave", EventArgs.Empty)
-        Assert.Equal("■#YYYY/MM/DD# の報告", Sql(db, "Select Content From FrmtTbl"))
+        Enter(2, "Monthly")
+        Assert.Equal("Monthly", f.Label18.Text)
+        For Each template As String In {"■#YYYY/MM# の月報", "■#YYYY/MM# の月報（改）"}
+            Assert.Empty(Answering(Sub()
+                                       f.TextBox11.Text = template
+                                       Raise(f.TextBox11, "Leave", EventArgs.Empty)
+                                   End Sub))
+            Assert.Equal(template, Sql(db, "Select Content From FrmtTbl WHERE FrmtName = 'Monthly'"))
+        Next
+        Assert.Equal("", Sql(db, "Select Content From FrmtTbl WHERE FrmtID = '1'"))
     End Sub
 
     <Fact>
@@ -76,7 +109,9 @@ Public Class FormatTests
     Public Sub AnotherDatabaseIsPickedStoredAndEveryViewReloaded()
         Dim other As String = NewDatabase()
         Row(other, "FrmtTbl", "1", "", "他の日報", "", "", "", "", "", "", "", "", "")
+        Formats("日報", "週報")
         Open()
+        f.DataGridView5.CurrentCell = f.DataGridView5.Rows(1).Cells(3)
         Dim shown = Answering(Sub() f.Button8.PerformClick(), ChooseFile(f.OpenFileDialog1, other))
         Assert.Equal({"活動管理帳情報の格納パス設定が完了しました。"}, shown)
         Assert.Equal(other, Setting("ActInfoPath"))
