@@ -287,6 +287,11 @@ Public Class Form1
             SQLStr = "Select * From NippoTbl WHERE UsedFrmt = '" & ApolosEsc(FormatName) & "' ORDER BY TrgtDay DESC"
         End If
         Try
+            ' RowCnt counts the rows listed below, for the width of their numbers.
+            Com = New System.Data.OleDb.OleDbCommand("Select Count(*) From NippoTbl WHERE Content <> '' AND (? = '全ての報告書' OR UsedFrmt = ?)", cn)
+            Com.Parameters.AddWithValue("FormatName", FormatName)
+            Com.Parameters.AddWithValue("UsedFrmt", FormatName)
+            RowCnt = Com.ExecuteScalar
             Com = New System.Data.OleDb.OleDbCommand(SQLStr, cn)
             Dr = Com.ExecuteReader
         Catch ex As Exception
@@ -419,6 +424,7 @@ Public Class Form1
                 ' Answering No reloads the grid, which brings the removed row back. Rows already
                 ' deleted earlier in this loop stay deleted.
                 If MessageBox.Show("フォーマット「" & Dr.GetString(2) & "」を使用している報告書が参照できなくなります。フォーマット「" & Dr.GetString(2) & "」を削除しますか？", "活動管理帳", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
+                    Dr.Close()
                     FormatDGV5Disp()
                     Exit Sub
                 Else
@@ -643,8 +649,9 @@ Public Class Form1
 
         Btitle = DRow.Cells(5).Value
         ' An empty MemoID marks the new-row line or the placeholder from MemoDGV3Disp. The memo is
-        ' inserted, and its ID, number and time are written back to the row.
+        ' inserted once it has a title, and its ID, number and time are written back to the row.
         If DRow.Cells(0).Value = "" Then
+            If DRow.Cells(3).Value = "" Then Exit Sub
             MemoID = DateTime.Now.ToString("yyyyMMddHHmmss")
             GdTime = DateTime.Now.ToString("yyyy/MM/dd HH:mm")
             SQLBun = "INSERT INTO MemoTbl VALUES('" & MemoID & "','" & GdTime & "','" & ApolosEsc(DRow.Cells(3).Value) & "','',"
@@ -700,6 +707,7 @@ Public Class Form1
             Next
             If FindSgin = 0 Then
                 If MessageBox.Show("メモ「" & Dr.GetString(2) & "」を削除しますか？", "活動管理帳", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
+                    Dr.Close()
                     MemoDGV3Disp()
                     Exit Sub
                 Else
@@ -735,9 +743,9 @@ Public Class Form1
     End Sub
     Private Sub TextBox4_TextChanged(sender As Object, e As EventArgs) Handles TextBox4.TextChanged
         If MemoSelfUpSign = 1 Then Exit Sub
-        ' "---------------" in Label33 marks that no memo is selected. The text is then not marked
-        ' as changed, and the warning shows only once.
-        If Label33.Text = "---------------" Then
+        ' "---------------" in Label33 marks that no memo is selected, and an empty one a memo
+        ' without a title yet. The text is then not marked as changed, and the warning shows only once.
+        If Label33.Text = "---------------" Or Label33.Text = "" Then
             If NoKeikokuSgin = 0 Then
                 NoKeikokuSgin = 1
                 MessageBox.Show("最初にメモ標題から入力してください！", "活動管理帳")
@@ -764,8 +772,9 @@ Public Class Form1
     End Sub
     Private Sub TextBox11_TextChanged(sender As Object, e As EventArgs) Handles TextBox11.TextChanged
         If FmtSelfUpSign = 1 Then Exit Sub
-        ' Follows the same rule for formats, with Label18 as the marker.
-        If Label18.Text = "---------------" Then
+        ' Follows the same rule for formats, with Label18 as the marker; FormatDGV5Disp's hint marks the
+        ' unnamed row of an empty table.
+        If Label18.Text = "---------------" Or Label18.Text = "フォーマット名入力→種別→フォーマット入力↓" Then
             If NoKeikokuSgin = 0 Then
                 NoKeikokuSgin = 1
                 MessageBox.Show("最初にフォーマット名から入力してください！", "活動管理帳")
@@ -1307,6 +1316,7 @@ Public Class Form1
             If FindSgin = 0 Then
                 If Dr.GetString(3) <> "" Then
                     If MessageBox.Show(Dr.GetString(2) & " " & Dr.GetString(4) & "を削除しますか？", "活動管理帳", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
+                        Dr.Close()
                         NippoDGV1Disp(ComboBox3.Text)
                         Exit Sub
                     End If
@@ -1572,6 +1582,7 @@ Public Class Form1
             HokokuChng2 = 0
             Dim GdTime As String = DateTime.Now.ToString("yyyy/MM/dd HH:mm")
             Dim DRow As DataGridViewRow
+            If DataGridView1.CurrentRow Is Nothing Then Exit Sub
             DRow = DataGridView1.Rows(DataGridView1.CurrentRow.Index)
             SQLBun = "UPDATE NippoTbl SET Content = '" & ApolosEsc(TextBox6.Text) & "' , SKTime = '" & GdTime & "'" & " WHERE TrgtDay = '" & ApolosEsc(DRow.Cells(2).Value) & "' AND UsedFrmt = '" & ApolosEsc(DRow.Cells(4).Value) & "'"
             RInfoDBAccess()

@@ -26,7 +26,8 @@ Public Class Form11
         strSubject = Form1.ThisMailstrSubject
 
         Try
-            System.Diagnostics.Process.Start("mailto:" + Me.ComboBox1.Text + "?subject=" + strSubject + "&body=" + strBody)
+            ' Subject and body are percent-encoded; the body's line breaks come already encoded as %0D%0A.
+            System.Diagnostics.Process.Start("mailto:" + Me.ComboBox1.Text + "?subject=" + Uri.EscapeDataString(strSubject) + "&body=" + Uri.EscapeDataString(strBody).Replace("%250D%250A", "%0D%0A"))
         Catch ex As Exception
             MessageBox.Show(Me.ComboBox1.Text + "へのメール送信要求ができませんでした！", "活動管理帳")
         End Try
@@ -68,6 +69,7 @@ Public Class Form11
         Catch ex As Exception
             ' Any read failure is reported as no registered addresses, and the list stays empty.
             MessageBox.Show("「報告書管理」タブの「ﾒｰﾙｱﾄﾞﾚｽ登録」ボタンをクリックし、送信先のメールアドレスを登録して下さい！", "活動管理帳")
+            If rd IsNot Nothing Then rd.Close()
             Exit Sub
         End Try
 

@@ -127,6 +127,7 @@ Public Class Form13
                 Com.Parameters.AddWithValue("@MemoID", Me.ThisMemoID)
                 Com.ExecuteNonQuery()
             Catch ex As Exception
+                MessageBox.Show(ex.Message, "活動管理帳")
                 Exit Sub
             End Try
             Form1.MemoDGV3Disp()
@@ -170,6 +171,7 @@ Public Class Form13
                 Com.Parameters.AddWithValue("@MemoID", Me.ThisMemoID)
                 Com.ExecuteNonQuery()
             Catch ex As Exception
+                MessageBox.Show(ex.Message, "活動管理帳")
                 Exit Sub
             End Try
             Form1.MemoDGV3Disp()

@@ -162,6 +162,7 @@ Public Class Form9
                 If MessageBox.Show("サイトMailAd" & "「" & dr.GetString(1) & "」を削除しますか？", "活動管理帳", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.No Then
                     ' Answering No reloads the grid from the table, which brings the removed row
                     ' back.
+                    dr.Close()
                     Call DGV5Disp()
                     Exit Sub
                 Else

@@ -93,6 +93,16 @@ Public Class FormatTests
     End Sub
 
     <Fact>
+    Public Sub ATemplateTypedBeforeTheFirstFormatIsNamedWarns()
+        Open()
+        Dim shown = Answering(Sub()
+                                  f.TextBox11.Text = "■#YYYY/MM/DD#"
+                                  Raise(f.TextBox11, "Leave", EventArgs.Empty)
+                              End Sub)
+        Assert.Equal({"最初にフォーマット名から入力してください！"}, shown)
+    End Sub
+
+    <Fact>
     Public Sub ADeletedFormatGoesAfterYes()
         Row(db, "FrmtTbl", "1", "", "日報", "", "", "", "", "", "", "", "", "")
         Row(db, "FrmtTbl", "2", "", "週報", "", "", "", "", "", "", "", "", "")

@@ -49,6 +49,15 @@ Public Class ListTests
     End Sub
 
     <Fact>
+    Public Sub TextTypedWhileTheListIsEmptyIsLeftAlone()
+        Sql(db, "Delete From NippoTbl WHERE UsedFrmt = '週報'")
+        f.ComboBox3.SelectedItem = "週報"
+        f.TextBox6.Text = "メモ"
+        Raise(f.TextBox6, "Leave", EventArgs.Empty)
+        Assert.Equal("15日の日報", Sql(db, "Select Content From NippoTbl WHERE NippoID = '1'"))
+    End Sub
+
+    <Fact>
     Public Sub FileOutputWritesTheSelectedReportsToTheChosenFile()
         f.DataGridView1.ClearSelection()
         Assert.Equal({"ファイルに出力したい報告書を報告書一覧上で指定してください！"}, Answering(Sub() f.Button10.PerformClick()))

@@ -45,6 +45,8 @@ Public Class MailTests
         Assert.Equal("10", w.DataGridView5.Rows(9).Cells(1).Value)
         Assert.Equal({"サイトMailAd「user10@example.jp」を削除しますか？"}, DeleteRow(w.DataGridView5, 0, DialogResult.No))
         Assert.Equal(11, w.DataGridView5.RowCount)
+        ' The question's reader is closed, so the file takes another writer.
+        Sql(db, "UPDATE MailAdTbl SET RFU2 = ''")
         DeleteRow(w.DataGridView5, 0, DialogResult.Yes)
         Assert.Equal(0L, Sql(db, "Select Count(*) From MailAdTbl WHERE Srno = '10'"))
         Assert.Equal(9L, Sql(db, "Select Count(*) From MailAdTbl"))

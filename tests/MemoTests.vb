@@ -58,6 +58,24 @@ Public Class MemoTests
     End Sub
 
     <Fact>
+    Public Sub ContentTypedIntoTheEmptyListWarnsToo()
+        Open()
+        f.DataGridView3.CurrentCell = f.DataGridView3.Rows(0).Cells(3)
+        Assert.Equal({"最初にメモ標題から入力してください！"}, Answering(Sub() f.TextBox4.Text = "牛乳"))
+    End Sub
+
+    <Fact>
+    Public Sub AFlagTickedBeforeATitleIsSavedWithTheTitle()
+        Memo("1", "買い物", "", False)
+        Open()
+        Click(f.DataGridView3, 1, 5)
+        Click(f.DataGridView3, 0, 3)
+        Assert.Equal(1L, Sql(db, "Select Count(*) From MemoTbl"))
+        TypeIn(f.DataGridView3, 1, 3, "会議")
+        Assert.Equal(True, Sql(db, "Select RFU From MemoTbl WHERE MemoName = '会議'"))
+    End Sub
+
+    <Fact>
     Public Sub ADeletedMemoGoesAfterYesAndComesBackAfterNo()
         Memo("1", "買い物", "", False)
         Memo("2", "会議", "", False)

@@ -186,13 +186,19 @@ Public Module TestKit
     Public Function DeleteRow(grid As DataGridView, row As Integer, answer As DialogResult) As List(Of String)
         Return Answering(
             Sub()
-                Dim r As Rectangle = grid.GetRowDisplayRectangle(row, True)
-                Dim at As New IntPtr((r.Top + r.Height \ 2) << 16 Or grid.RowHeadersWidth \ 2)
-                grid.WindowTarget.OnMessage(Message.Create(grid.Handle, &H201, New IntPtr(1), at))
-                grid.WindowTarget.OnMessage(Message.Create(grid.Handle, &H202, IntPtr.Zero, at))
+                Click(grid, row, -1)
                 Press(grid, Keys.Delete)
             End Sub, answer)
     End Function
+
+    ''' <summary>Clicks a grid's cell, or its row header for column -1, with the mouse.</summary>
+    Public Sub Click(grid As DataGridView, row As Integer, column As Integer)
+        Dim r As Rectangle = grid.GetCellDisplayRectangle(column, row, True)
+        Dim at As New IntPtr((r.Top + r.Height \ 2) << 16 Or (r.Left + r.Width \ 2))
+        grid.WindowTarget.OnMessage(Message.Create(grid.Handle, &H201, New IntPtr(1), at))
+        grid.WindowTarget.OnMessage(Message.Create(grid.Handle, &H202, IntPtr.Zero, at))
+        Application.DoEvents()
+    End Sub
 
     ''' <summary>
     ''' Presses a key on a control as the message loop hands it on: to the pre-processing first, and
