@@ -15,7 +15,7 @@ Public Class Form1
     Public ActInfoPath As String = ""
     Public KigenGire As String = ""
 
-    Dim NoMsgSgin As Integer = 0
+    Dim NoMsgSign As Integer = 0
     Dim ComboChangeByMe As Integer = 0
 
     Dim NippoDayByUser As String = ""
@@ -56,7 +56,7 @@ Public Class Form1
     Dim HokokuChng2 As Integer = 0
     Dim FmtChng As Integer = 0
     Dim MemoChng As Integer = 0
-    Dim NoKeikokuSgin As Integer = 0
+    Dim NoKeikokuSign As Integer = 0
 
     ''' <summary>
     ''' When KigenGire holds "KikanEnd", closing does not save the selection.
@@ -279,7 +279,7 @@ Public Class Form1
         Dim RowCnt As Integer
         Dim Dr As System.Data.OleDb.OleDbDataReader
         Dim SQLStr As String
-        Dim FrmtNo As String
+        Dim NippoNo As String
 
         If FormatName = "全ての報告書" Then
             SQLStr = "Select * From NippoTbl ORDER BY TrgtDay DESC"
@@ -313,20 +313,20 @@ Public Class Form1
             If Dr.GetString(3) = "" Then
             Else
                 Dim iyy As Integer = i + 1
-                FrmtNo = iyy.ToString
-                If (RowCnt.ToString).Length - FrmtNo.Length = 1 Then
-                    FrmtNo = " " & FrmtNo
-                ElseIf (RowCnt.ToString).Length - FrmtNo.Length = 2 Then
-                    FrmtNo = "  " & FrmtNo
-                ElseIf (RowCnt.ToString).Length - FrmtNo.Length = 3 Then
-                    FrmtNo = "   " & FrmtNo
-                ElseIf (RowCnt.ToString).Length - FrmtNo.Length = 4 Then
-                    FrmtNo = "    " & FrmtNo
-                ElseIf (RowCnt.ToString).Length - FrmtNo.Length = 5 Then
-                    FrmtNo = "      " & FrmtNo
+                NippoNo = iyy.ToString
+                If (RowCnt.ToString).Length - NippoNo.Length = 1 Then
+                    NippoNo = " " & NippoNo
+                ElseIf (RowCnt.ToString).Length - NippoNo.Length = 2 Then
+                    NippoNo = "  " & NippoNo
+                ElseIf (RowCnt.ToString).Length - NippoNo.Length = 3 Then
+                    NippoNo = "   " & NippoNo
+                ElseIf (RowCnt.ToString).Length - NippoNo.Length = 4 Then
+                    NippoNo = "    " & NippoNo
+                ElseIf (RowCnt.ToString).Length - NippoNo.Length = 5 Then
+                    NippoNo = "      " & NippoNo
                 End If
 
-                DataGridView1.Rows.Add(Dr.GetString(0), FrmtNo, Dr.GetString(2), Dr.GetString(1), Dr.GetString(4), Dr.GetString(3))
+                DataGridView1.Rows.Add(Dr.GetString(0), NippoNo, Dr.GetString(2), Dr.GetString(1), Dr.GetString(4), Dr.GetString(3))
                 i = i + 1
             End If
         Loop
@@ -398,7 +398,7 @@ Public Class Form1
         Dim DRow As DataGridViewRow
         Dim SQLStr As String
         Dim i As Integer = 0
-        Dim FindSgin As Integer = 0
+        Dim FindSign As Integer = 0
 
         ' Mono raises this event from the refill's Rows.Clear too.
         If DGV5KoshinMuyo = 1 Then Exit Sub
@@ -412,15 +412,15 @@ Public Class Form1
         End Try
 
         Do While Dr.Read
-            FindSgin = 0
+            FindSign = 0
             For i = 0 To DataGridView5.RowCount - 2
                 DRow = DataGridView5.Rows(i)
                 If Dr.GetString(0) = DRow.Cells(0).Value Then
-                    FindSgin = FindSgin + 1
+                    FindSign = FindSign + 1
                     Exit For
                 End If
             Next
-            If FindSgin = 0 Then
+            If FindSign = 0 Then
                 ' Answering No reloads the grid, which brings the removed row back. Rows already
                 ' deleted earlier in this loop stay deleted.
                 If MessageBox.Show("フォーマット「" & Dr.GetString(2) & "」を使用している報告書が参照できなくなります。フォーマット「" & Dr.GetString(2) & "」を削除しますか？", "活動管理帳", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
@@ -537,7 +537,7 @@ Public Class Form1
         Dim Dr As System.Data.OleDb.OleDbDataReader
         Dim RowCnt As Integer
         Dim SQLStr As String
-        Dim SnkiNo As String
+        Dim MemoNo As String
 
         Dim Ci As Integer
         Ci = CntCellIndexM
@@ -578,19 +578,19 @@ Public Class Form1
         Dim i As Integer = 0
         Do While Dr.Read
             Dim iyy As Integer = i + 1
-            SnkiNo = iyy.ToString
-            If (RowCnt.ToString).Length - SnkiNo.Length = 1 Then
-                SnkiNo = " " & SnkiNo
-            ElseIf (RowCnt.ToString).Length - SnkiNo.Length = 2 Then
-                SnkiNo = "  " & SnkiNo
-            ElseIf (RowCnt.ToString).Length - SnkiNo.Length = 3 Then
-                SnkiNo = "   " & SnkiNo
-            ElseIf (RowCnt.ToString).Length - SnkiNo.Length = 4 Then
-                SnkiNo = "    " & SnkiNo
-            ElseIf (RowCnt.ToString).Length - SnkiNo.Length = 5 Then
-                SnkiNo = "      " & SnkiNo
+            MemoNo = iyy.ToString
+            If (RowCnt.ToString).Length - MemoNo.Length = 1 Then
+                MemoNo = " " & MemoNo
+            ElseIf (RowCnt.ToString).Length - MemoNo.Length = 2 Then
+                MemoNo = "  " & MemoNo
+            ElseIf (RowCnt.ToString).Length - MemoNo.Length = 3 Then
+                MemoNo = "   " & MemoNo
+            ElseIf (RowCnt.ToString).Length - MemoNo.Length = 4 Then
+                MemoNo = "    " & MemoNo
+            ElseIf (RowCnt.ToString).Length - MemoNo.Length = 5 Then
+                MemoNo = "      " & MemoNo
             End If
-            DataGridView3.Rows.Add(Dr.GetString(0), SnkiNo, Dr.GetString(1), Dr.GetString(2), Dr.GetString(3), Dr.GetValue(4))
+            DataGridView3.Rows.Add(Dr.GetString(0), MemoNo, Dr.GetString(1), Dr.GetString(2), Dr.GetString(3), Dr.GetValue(4))
             i = i + 1
         Loop
         DGV3KoshinMuyo = 0
@@ -637,7 +637,7 @@ Public Class Form1
         If NewRowLater(DataGridView3, e, AddressOf DataGridView3_CellValueChanged) Then Exit Sub
 
         Dim DRow As DataGridViewRow
-        Dim Btitle As Boolean
+        Dim RFU As Boolean
         Dim GdTime As String
 
         Try
@@ -647,7 +647,7 @@ Public Class Form1
             Exit Sub
         End Try
 
-        Btitle = DRow.Cells(5).Value
+        RFU = DRow.Cells(5).Value
         ' An empty MemoID marks the new-row line or the placeholder from MemoDGV3Disp. The memo is
         ' inserted once it has a title, and its ID, number and time are written back to the row.
         If DRow.Cells(0).Value = "" Then
@@ -655,8 +655,8 @@ Public Class Form1
             MemoID = DateTime.Now.ToString("yyyyMMddHHmmss")
             GdTime = DateTime.Now.ToString("yyyy/MM/dd HH:mm")
             SQLBun = "INSERT INTO MemoTbl VALUES('" & MemoID & "','" & GdTime & "','" & ApolosEsc(DRow.Cells(3).Value) & "','',"
-            ' Btitle goes into the SQL as the unquoted literal True or False.
-            SQLBun = SQLBun & Btitle & ",'','','','')"
+            ' RFU goes into the SQL as the unquoted literal True or False.
+            SQLBun = SQLBun & RFU & ",'','','','')"
             RInfoDBAccess()
             DGV3KoshinMuyo = 1
             DRow.Cells(0).Value = MemoID
@@ -667,7 +667,7 @@ Public Class Form1
             MemoID = DRow.Cells(0).Value
             GdTime = DateTime.Now.ToString("yyyy/MM/dd HH:mm")
             SQLBun = "UPDATE MemoTbl SET SKTime = '" & GdTime & "', MemoName = '" & ApolosEsc(DRow.Cells(3).Value) & "' , RFU = "
-            SQLBun = SQLBun & Btitle & " WHERE MemoID = '" & ApolosEsc(MemoID) & "'"
+            SQLBun = SQLBun & RFU & " WHERE MemoID = '" & ApolosEsc(MemoID) & "'"
             RInfoDBAccess()
             DGV3KoshinMuyo = 1
             DRow.Cells(2).Value = GdTime
@@ -684,7 +684,7 @@ Public Class Form1
         Dim DRow As DataGridViewRow
         Dim SQLStr As String
         Dim i As Integer = 0
-        Dim FindSgin As Integer = 0
+        Dim FindSign As Integer = 0
 
         If DGV3KoshinMuyo = 1 Then Exit Sub
         SQLStr = "Select * From MemoTbl"
@@ -697,15 +697,15 @@ Public Class Form1
         End Try
 
         Do While Dr.Read
-            FindSgin = 0
+            FindSign = 0
             For i = 0 To DataGridView3.RowCount - 2
                 DRow = DataGridView3.Rows(i)
                 If Dr.GetString(0) = DRow.Cells(0).Value Then
-                    FindSgin = FindSgin + 1
+                    FindSign = FindSign + 1
                     Exit For
                 End If
             Next
-            If FindSgin = 0 Then
+            If FindSign = 0 Then
                 If MessageBox.Show("メモ「" & Dr.GetString(2) & "」を削除しますか？", "活動管理帳", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
                     Dr.Close()
                     MemoDGV3Disp()
@@ -719,7 +719,7 @@ Public Class Form1
         Dr.Close()
     End Sub
     ''' <summary>
-    ''' Saves only when TextBox4_TextChanged has set MemoChng. Leaving also resets NoKeikokuSgin, so
+    ''' Saves only when TextBox4_TextChanged has set MemoChng. Leaving also resets NoKeikokuSign, so
     ''' the next edit made without a title warns again.
     ''' </summary>
     Private Sub TextBox4_Leave(sender As Object, e As EventArgs) Handles TextBox4.Leave
@@ -727,7 +727,7 @@ Public Class Form1
         Dim GdTime As String
         Dim DRow As DataGridViewRow
         GdCnt = TextBox4.Text
-        NoKeikokuSgin = 0
+        NoKeikokuSign = 0
         If MemoChng = 1 Then
             MemoChng = 0
             ApolosCheck(GdCnt)
@@ -746,8 +746,8 @@ Public Class Form1
         ' "---------------" in Label33 marks that no memo is selected, and an empty one a memo
         ' without a title yet. The text is then not marked as changed, and the warning shows only once.
         If Label33.Text = "---------------" Or Label33.Text = "" Then
-            If NoKeikokuSgin = 0 Then
-                NoKeikokuSgin = 1
+            If NoKeikokuSign = 0 Then
+                NoKeikokuSign = 1
                 MessageBox.Show("最初にメモ標題から入力してください！", "活動管理帳")
             End If
         Else
@@ -758,7 +758,7 @@ Public Class Form1
         Dim GdCnt As String
         Dim GdTime As String
         Dim DRow As DataGridViewRow
-        NoKeikokuSgin = 0
+        NoKeikokuSign = 0
         If FmtChng = 1 Then
             FmtChng = 0
             GdCnt = TextBox11.Text
@@ -775,8 +775,8 @@ Public Class Form1
         ' Follows the same rule for formats, with Label18 as the marker; FormatDGV5Disp's hint marks the
         ' unnamed row of an empty table.
         If Label18.Text = "---------------" Or Label18.Text = "フォーマット名入力→種別→フォーマット入力↓" Then
-            If NoKeikokuSgin = 0 Then
-                NoKeikokuSgin = 1
+            If NoKeikokuSign = 0 Then
+                NoKeikokuSign = 1
                 MessageBox.Show("最初にフォーマット名から入力してください！", "活動管理帳")
             End If
         Else
@@ -851,20 +851,20 @@ Public Class Form1
                 Com.ExecuteNonQuery()
             End If
         Catch e As Exception
-            ' NoMsgSgin = 999 mutes every later error dialog, so only the first failure is
+            ' NoMsgSign = 999 mutes every later error dialog, so only the first failure is
             ' reported until something sets it back to 0.
-            If NoMsgSgin <> 999 Then
+            If NoMsgSign <> 999 Then
                 MessageBox.Show(e.Message, "活動管理帳")
                 MessageBox.Show("データベースを正しく接続した後、活動管理帳を起動して下さい。", "活動管理帳")
-                NoMsgSgin = 999
+                NoMsgSign = 999
             End If
         End Try
     End Sub
     Public Sub DBSelectErrorMsg(ByVal SQLSelectStatement As String, ByVal SelectError As String)
-        If NoMsgSgin <> 999 Then
+        If NoMsgSign <> 999 Then
             MessageBox.Show(SelectError, "活動管理帳")
             MessageBox.Show("データベースを正しく接続した後、活動管理帳を起動して下さい。", "活動管理帳")
-            NoMsgSgin = 999
+            NoMsgSign = 999
         End If
     End Sub
     ''' <summary>
@@ -878,7 +878,7 @@ Public Class Form1
         If ComboChangeByMe = 1 Then Exit Sub
         Dim RowCnt As Integer
         ' Errors stay silent here because this also runs while the form is closing.
-        NoMsgSgin = 999
+        NoMsgSign = 999
         SQLBun = "UPDATE FrmtTbl SET Used = '' WHERE Used = '1'"
         RInfoDBAccess()
 
@@ -898,7 +898,7 @@ Public Class Form1
             RInfoDBAccess()
         End If
 
-        NoMsgSgin = 0
+        NoMsgSign = 0
     End Sub
     Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox1.SelectedIndexChanged
         CntFormatSave()
@@ -914,7 +914,7 @@ Public Class Form1
     ''' clear next time.
     ''' </summary>
     Public Sub SetFrmtNameToCombo(ByRef ComboCtrl As ComboBox)
-        Dim UsedSgin As Integer = 0
+        Dim UsedSign As Integer = 0
         Dim OneFrmt As String = ""
         Dim Dr As System.Data.OleDb.OleDbDataReader
         Dim SQLStr As String
@@ -936,7 +936,7 @@ Public Class Form1
                 End If
                 If Dr.GetString(5) = "1" Then
                     ComboCtrl.Text = Dr.GetString(2)
-                    UsedSgin = 1
+                    UsedSign = 1
                 End If
             Loop
         Catch ex As Exception
@@ -945,7 +945,7 @@ Public Class Form1
         End Try
         Dr.Close()
 
-        If UsedSgin = 0 Then
+        If UsedSign = 0 Then
             If ComboCtrl.Text <> "" Then
                 SQLBun = "UPDATE FrmtTbl SET Used = '1' WHERE FrmtName = '" & ApolosEsc(ComboCtrl.Text) & "'"
                 RInfoDBAccess()
@@ -954,7 +954,7 @@ Public Class Form1
         ComboChangeByMe = 0
     End Sub
     Private Sub SetFrmtNameToCombo2(ByRef ComboCtrl As ComboBox)
-        Dim UsedSgin As Integer = 0
+        Dim UsedSign As Integer = 0
         Dim OneFrmt As String = ""
         Dim Dr As System.Data.OleDb.OleDbDataReader
         Dim SQLStr As String
@@ -977,7 +977,7 @@ Public Class Form1
         End Try
         Dr.Close()
 
-        If UsedSgin = 0 Then
+        If UsedSign = 0 Then
             If ComboCtrl.Text <> "" Then
                 SQLBun = "UPDATE FrmtTbl SET Used = '1' WHERE FrmtName = '" & ApolosEsc(ComboCtrl.Text) & "'"
                 RInfoDBAccess()
@@ -991,7 +991,7 @@ Public Class Form1
     ''' format, which the Substring parsing expects as yyyy/MM/dd.
     ''' </summary>
     Private Sub MonthCalendar2_DateSelected(sender As Object, e As DateRangeEventArgs) Handles MonthCalendar2.DateSelected
-        Label16.Text = "★" & MonthCalendar2.SelectionEnd.Date & "(" & GetNumberToYohbi(MonthCalendar2.SelectionEnd.DayOfWeek) & ") " & ComboBox1.Text
+        Label16.Text = "★" & MonthCalendar2.SelectionEnd.Date & "(" & GetNumberToYobi(MonthCalendar2.SelectionEnd.DayOfWeek) & ") " & ComboBox1.Text
         NippoDayByUser = MonthCalendar2.SelectionEnd.Date
         NippoOutput()
         TukiMokuhyouOutput()
@@ -1000,7 +1000,7 @@ Public Class Form1
     ''' <summary>
     ''' YNumber is a DayOfWeek number, with 0 for Sunday. Any value above 5 returns "土".
     ''' </summary>
-    Private Function GetNumberToYohbi(ByVal YNumber As String) As String
+    Private Function GetNumberToYobi(ByVal YNumber As String) As String
         If YNumber = 0 Then
             Return "日"
         ElseIf YNumber = 1 Then
@@ -1288,7 +1288,7 @@ Public Class Form1
         Dim DRow As DataGridViewRow
         Dim SQLStr As String
         Dim i As Integer = 0
-        Dim FindSgin As Integer = 0
+        Dim FindSign As Integer = 0
 
         If ComboBox3.Text = "全ての報告書" Then
             SQLStr = "Select * From NippoTbl ORDER BY TrgtDay DESC"
@@ -1305,15 +1305,15 @@ Public Class Form1
         End Try
 
         Do While Dr.Read
-            FindSgin = 0
+            FindSign = 0
             For i = 0 To DataGridView1.RowCount - 1
                 DRow = DataGridView1.Rows(i)
                 If Dr.GetString(0) = DRow.Cells(0).Value Then
-                    FindSgin = FindSgin + 1
+                    FindSign = FindSign + 1
                     Exit For
                 End If
             Next
-            If FindSgin = 0 Then
+            If FindSign = 0 Then
                 If Dr.GetString(3) <> "" Then
                     If MessageBox.Show(Dr.GetString(2) & " " & Dr.GetString(4) & "を削除しますか？", "活動管理帳", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
                         Dr.Close()
@@ -1477,7 +1477,7 @@ Public Class Form1
         If NowUser <> "" Then
             ReLogonFrm.TextBox1.Text = NowUser
             ReLogonFrm.NowUserID = NowUser
-            ReLogonFrm.KyuPasssWord = NowPswrd
+            ReLogonFrm.KyuPassWord = NowPswrd
             ReLogonFrm.ShowDialog()
         Else
             If MessageBox.Show("活動管理帳のログオン機能を使用にしますか？", "活動管理帳", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then

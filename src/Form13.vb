@@ -8,22 +8,22 @@ Public Class Form13
     Private Com As OleDbCommand
     Private LoopCnt As Integer = 0
     Private ThisMemoID As String = "" '現在処理中のメモID
-    Private SelfChngSgin As Integer = 0 'TextBox4自身での変更であれば１、アプリでの変更であれば０
-    Private TxtChngSgin As Integer = 0 'TextBox4での変更であれば１
-    Private SelfChngSginH As Integer = 0 'TextBox1自身での変更であれば１、アプリでの変更であれば０
-    Private TxtChngSginH As Integer = 0 'TextBox1での変更であれば１
+    Private SelfChngSign As Integer = 0 'TextBox4自身での変更であれば１、アプリでの変更であれば０
+    Private TxtChngSign As Integer = 0 'TextBox4での変更であれば１
+    Private SelfChngSignH As Integer = 0 'TextBox1自身での変更であれば１、アプリでの変更であれば０
+    Private TxtChngSignH As Integer = 0 'TextBox1での変更であれば１
 
     Private Sub Form13_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
 
         ' Raising the flag keeps this load from counting as a user edit, so nothing is saved and
         ' the countdown is not reset.
-        Me.SelfChngSgin = 1
+        Me.SelfChngSign = 1
         Me.TextBox4.Text = Form1.FukiDasiMemo
-        Me.SelfChngSgin = 0
+        Me.SelfChngSign = 0
 
-        Me.SelfChngSginH = 1
+        Me.SelfChngSignH = 1
         Me.TextBox1.Text = Form1.FukiDasiMemoName
-        Me.SelfChngSginH = 0
+        Me.SelfChngSignH = 0
 
         ' Each tick adds one to LoopCnt; typing in either box sets it back to zero.
         Me.Timer1.Interval = 1000 '１秒
@@ -91,13 +91,13 @@ Public Class Form13
 
     Private Sub TextBox4_TextChanged(sender As System.Object, e As System.EventArgs) Handles TextBox4.TextChanged
 
-        If Me.SelfChngSgin = 1 Then
+        If Me.SelfChngSign = 1 Then
             Exit Sub
         End If
 
         Me.LoopCnt = 0
 
-        Me.TxtChngSgin = 1
+        Me.TxtChngSign = 1
 
     End Sub
 
@@ -107,10 +107,10 @@ Public Class Form13
         Dim Dtime As String
         Dim strMemo As String
 
-        If Me.TxtChngSgin = 1 Then
+        If Me.TxtChngSign = 1 Then
 
             ' Cleared before saving, so another save happens only after a new edit.
-            Me.TxtChngSgin = 0
+            Me.TxtChngSign = 0
 
             strMemo = Me.TextBox4.Text
 
@@ -138,11 +138,11 @@ Public Class Form13
 
     Private Sub TextBox1_TextChanged(sender As System.Object, e As System.EventArgs) Handles TextBox1.TextChanged
 
-        If Me.SelfChngSginH = 1 Then
+        If Me.SelfChngSignH = 1 Then
             Exit Sub
         End If
 
-        Me.TxtChngSginH = 1
+        Me.TxtChngSignH = 1
 
         Me.LoopCnt = 0
 
@@ -155,9 +155,9 @@ Public Class Form13
         Dim strMemo As String
 
         ' Same steps as TextBox4_Leave, but the title goes into MemoName.
-        If Me.TxtChngSginH = 1 Then
+        If Me.TxtChngSignH = 1 Then
 
-            Me.TxtChngSginH = 0
+            Me.TxtChngSignH = 0
 
             strMemo = Me.TextBox1.Text
 
