@@ -240,8 +240,7 @@ Public Class Form1
         DataGridView5.Rows.Clear()
         Dim i As Integer = 0
         Do While Dr.Read
-            Dim iyy As Integer = i + 1
-            FrmtNo = iyy.ToString
+            FrmtNo = (i + 1).ToString
             ' Left-pads the running number to the digit count of RowCnt so the No column lines up.
             ' For example, RowCnt 120 and row 7 give "  7".
             If (RowCnt.ToString).Length - FrmtNo.Length = 1 Then
@@ -312,8 +311,7 @@ Public Class Form1
             ' CntFormatSave creates.
             If Dr.GetString(3) = "" Then
             Else
-                Dim iyy As Integer = i + 1
-                NippoNo = iyy.ToString
+                NippoNo = (i + 1).ToString
                 If (RowCnt.ToString).Length - NippoNo.Length = 1 Then
                     NippoNo = " " & NippoNo
                 ElseIf (RowCnt.ToString).Length - NippoNo.Length = 2 Then
@@ -577,8 +575,7 @@ Public Class Form1
         DataGridView3.Rows.Clear()
         Dim i As Integer = 0
         Do While Dr.Read
-            Dim iyy As Integer = i + 1
-            MemoNo = iyy.ToString
+            MemoNo = (i + 1).ToString
             If (RowCnt.ToString).Length - MemoNo.Length = 1 Then
                 MemoNo = " " & MemoNo
             ElseIf (RowCnt.ToString).Length - MemoNo.Length = 2 Then
@@ -915,7 +912,6 @@ Public Class Form1
     ''' </summary>
     Public Sub SetFrmtNameToCombo(ByRef ComboCtrl As ComboBox)
         Dim UsedSign As Integer = 0
-        Dim OneFrmt As String = ""
         Dim Dr As System.Data.OleDb.OleDbDataReader
         Dim SQLStr As String
 
@@ -955,7 +951,6 @@ Public Class Form1
     End Sub
     Private Sub SetFrmtNameToCombo2(ByRef ComboCtrl As ComboBox)
         Dim UsedSign As Integer = 0
-        Dim OneFrmt As String = ""
         Dim Dr As System.Data.OleDb.OleDbDataReader
         Dim SQLStr As String
 
@@ -1490,7 +1485,6 @@ Public Class Form1
         Dim Form11 As New Form11
 
         ThisMailstrBody = ""
-        Dim i As Integer
         Dim ii As Integer
         Dim hokokusyo() As String
         hokokusyo = TextBox4.Lines
@@ -1515,7 +1509,6 @@ Public Class Form1
         Dim Form11 As New Form11
 
         ThisMailstrBody = ""
-        Dim i As Integer
         Dim ii As Integer
         Dim hokokusyo() As String
         hokokusyo = TextBox10.Lines
@@ -1532,7 +1525,6 @@ Public Class Form1
         Dim Form11 As New Form11
 
         ThisMailstrBody = ""
-        Dim i As Integer
         Dim ii As Integer
         Dim hokokusyo() As String
         hokokusyo = TextBox6.Lines

@@ -2,8 +2,6 @@ Imports System.Data.OleDb
 
 Public Class Form11
     Private Com As OleDbCommand
-    Private SQLBun As String
-    Private UpdateCount As Integer
 
     Private Sub Form11_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
         Me.Label1.Text = "件名：" & Form1.ThisMailstrSubject

@@ -103,7 +103,6 @@ Public Class Form13
 
     Private Sub TextBox4_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox4.Leave
 
-        Dim Now As System.DateTime
         Dim Dtime As String
         Dim strMemo As String
 
@@ -114,9 +113,8 @@ Public Class Form13
 
             strMemo = Me.TextBox4.Text
 
-            Now = System.DateTime.Now
             ' Edit time is stored as text to the minute, without seconds.
-            Dtime = Now.ToString("yyyy/MM/dd HH:mm")
+            Dtime = DateTime.Now.ToString("yyyy/MM/dd HH:mm")
 
             Try
                 ' OleDb parameters are positional, so they must be added in the order of the ?
@@ -150,7 +148,6 @@ Public Class Form13
 
     Private Sub TextBox1_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox1.Leave
 
-        Dim Now As System.DateTime
         Dim Dtime As String
         Dim strMemo As String
 
@@ -161,8 +158,7 @@ Public Class Form13
 
             strMemo = Me.TextBox1.Text
 
-            Now = System.DateTime.Now
-            Dtime = Now.ToString("yyyy/MM/dd HH:mm")
+            Dtime = DateTime.Now.ToString("yyyy/MM/dd HH:mm")
 
             Try
                 Com = New OleDbCommand("UPDATE MemoTbl SET SKTime = ? , MemoName = ? WHERE MemoID = ?", Form1.cn)
