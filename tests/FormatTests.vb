@@ -1,4 +1,4 @@
-''' <summary>The フォーマット管理 tab (jobs J18 to J20).</summary>
+''' <summary>The フォーマット管理 tab.</summary>
 Public Class FormatTests
     Implements IDisposable
     Private ReadOnly db As String = NewDatabase()

@@ -1,4 +1,4 @@
-''' <summary>The 報告書一覧 tab (jobs J13 to J17) and Form14.</summary>
+''' <summary>The 報告書一覧 tab and Form14.</summary>
 Public Class ListTests
     Implements IDisposable
     Private ReadOnly db As String = NewDatabase()

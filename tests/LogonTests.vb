@@ -1,4 +1,4 @@
-''' <summary>ログオン設定 (job J20): LogonFrm and LogonFrm2, as the next start's LogonGamen sees them.</summary>
+''' <summary>ログオン設定: LogonFrm and LogonFrm2, as the next start's LogonGamen sees them.</summary>
 Public Class LogonTests
     Implements IDisposable
     Private f As Form1

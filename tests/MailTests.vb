@@ -1,4 +1,4 @@
-''' <summary>ﾒｰﾙｱﾄﾞﾚｽ登録 (Form9, job J21), mail sending (Form11, J28) and the help windows.</summary>
+''' <summary>ﾒｰﾙｱﾄﾞﾚｽ登録 (Form9), mail sending (Form11) and the help windows.</summary>
 Public Class MailTests
     Implements IDisposable
     Private ReadOnly db As String = NewDatabase()

@@ -1,4 +1,4 @@
-''' <summary>The メモ作成 tab (jobs J23 to J26) and the reminders of Form13 (J27).</summary>
+''' <summary>The メモ作成 tab and the reminders of Form13.</summary>
 Public Class MemoTests
     Implements IDisposable
     Private ReadOnly db As String = NewDatabase()

@@ -1,4 +1,4 @@
-''' <summary>The 報告書作成 tab (jobs J4 to J12).</summary>
+''' <summary>The 報告書作成 tab.</summary>
 Public Class ReportTests
     Implements IDisposable
     Private ReadOnly db As String = NewDatabase()

@@ -1,6 +1,6 @@
 Imports Microsoft.Win32
 
-''' <summary>The start: licence, logon and the database (jobs J1 to J3).</summary>
+''' <summary>The start: licence, logon and the database.</summary>
 Public Class StartTests
     Implements IDisposable
 
