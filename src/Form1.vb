@@ -873,7 +873,6 @@ Public Class Form1
         ' Skipped while SetFrmtNameToCombo is refilling ComboBox1, because setting its Text there
         ' raises SelectedIndexChanged while the list is only half built.
         If ComboChangeByMe = 1 Then Exit Sub
-        Dim RowCnt As Integer
         ' Errors stay silent here because this also runs while the form is closing.
         NoMsgSign = 999
         SQLBun = "UPDATE FrmtTbl SET Used = '' WHERE Used = '1'"
